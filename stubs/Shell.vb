@@ -3,7 +3,9 @@
 ' Environment.SystemDirectory (here the stand-in cmd.exe), hidden, and waits when asked to.
 Module ShellStandIn
     Public Function Shell(ByVal PathName As String, ByVal Style As AppWinStyle, ByVal Wait As Boolean) As Integer
-        Dim info As New ProcessStartInfo(Environment.SystemDirectory & "\cmd.exe", "/c """ & PathName & """")
+        ' Process.Start does not follow MONO_IOMAP, so the path of cmd.exe gets this system's separator.
+        Dim cmd As String = (Environment.SystemDirectory & "\cmd.exe").Replace("\"c, IO.Path.DirectorySeparatorChar)
+        Dim info As New ProcessStartInfo(cmd, "/c """ & PathName & """")
         info.UseShellExecute = False
         info.CreateNoWindow = (Style = AppWinStyle.Hide)
         Using pro As Process = Process.Start(info)
