@@ -407,6 +407,8 @@ Public Class QzSafe
             strCmd += "net start mysql"
             strCmdName(strCmd)
         End If
+        PbarSys.Value = PbarSys.Value + 1
+        xitonganquanjindu.Text = FormatNumber(PbarSys.Value / PbarSys.Maximum * 100, 0, TriState.True) + "%"
         '设置各磁盘只留管理员、系统组完全控制权限
         If cheSata.Checked Then
             strCmd = ""
