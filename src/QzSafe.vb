@@ -683,7 +683,7 @@ Public Class QzSafe
                                 If checktoscan = True Then
                                     Dim Array1
                                     Dim tmpFilename As String
-                                    Array1 = Split(myfiles(i), "\")
+                                    Array1 = Split(myfiles(i), System.IO.Path.DirectorySeparatorChar)
                                     tmpFilename = Array1(UBound(Array1))
                                     Dim str As String
                                     Dim f As Integer
