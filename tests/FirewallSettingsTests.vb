@@ -1,9 +1,7 @@
 Public Class FirewallSettingsTests
     <Fact>
     Public Sub SavesTheFileTypesAndSize()
-        Reset()
-        AddKeys("eval(")
-        Using console = StartConsole()
+        Using console = StartWithAKey()
             console.TextFilter.Text = "asp,aspx,jsp"
             console.txt_macSize.Text = "2048"
             Dim said = Answering(Sub() console.ButChanFilTer.PerformClick())
@@ -15,9 +13,7 @@ Public Class FirewallSettingsTests
 
     <Fact>
     Public Sub RefusesASizeThatIsNotANumberAndSavesNothing()
-        Reset()
-        AddKeys("eval(")
-        Using console = StartConsole()
+        Using console = StartWithAKey()
             console.TextFilter.Text = "asp,aspx,jsp"
             console.txt_macSize.Text = "2k"
             Dim said = Answering(Sub() console.ButChanFilTer.PerformClick())
@@ -29,9 +25,7 @@ Public Class FirewallSettingsTests
 
     <Fact>
     Public Sub LogAndBackupSwitchesWriteTrueOrFalse()
-        Reset()
-        AddKeys("eval(")
-        Using console = StartConsole()
+        Using console = StartWithAKey()
             console.CheSafe_Log.Checked = False
             console.CheBack.Checked = False
             Assert.Contains("WriteLog=False", IniLines())
@@ -45,9 +39,7 @@ Public Class FirewallSettingsTests
 
     <Fact>
     Public Sub WholeDiskMonitoringLocksTheFolderListAndWarnsWhenOffWithNoFolder()
-        Reset()
-        AddKeys("eval(")
-        Using console = StartConsole()
+        Using console = StartWithAKey()
             Assert.False(console.lstV.Enabled)
             Dim said = Answering(Sub() console.chk_AllDisk.Checked = False)
             Assert.Equal({"提示，您已取消全盘监控，请选择要监控的文件夹。"}, said)

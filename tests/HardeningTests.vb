@@ -3,9 +3,7 @@ Public Class HardeningTests
 
     <Fact>
     Public Sub RunsTheCommandsOfTheCheckedOptionsThroughCmd()
-        Reset()
-        AddKeys("eval(")
-        Using console = StartConsole()
+        Using console = StartWithAKey()
             console.TabControl1.SelectedTab = console.TabPage3
             console.che445.Checked = True
             console.Chehappy.Checked = True
@@ -21,9 +19,7 @@ Public Class HardeningTests
 
     <Fact>
     Public Sub SelectAllRunsEveryOptionAndTheProgressReachesItsEnd()
-        Reset()
-        AddKeys("eval(")
-        Using console = StartConsole()
+        Using console = StartWithAKey()
             console.TabControl1.SelectedTab = console.TabPage3
             console.CheAll.Checked = True
             console.butsyssafe.PerformClick()

@@ -70,6 +70,15 @@ Module Harness
     End Function
 
     ''' <summary>
+    ''' Reset with these settings and the key "eval(", then StartConsole.
+    ''' </summary>
+    Function StartWithAKey(Optional ByVal ini As String = Nothing) As QzSafe
+        Reset(ini)
+        AddKeys("eval(")
+        Return StartConsole()
+    End Function
+
+    ''' <summary>
     ''' Runs act, confirming each modal dialog it opens: the text of each message box, or the title
     ''' of each other dialog, is returned in order. A folder dialog answers with its SelectedPath.
     ''' </summary>

@@ -6,9 +6,7 @@ Public Class PortTests
 
     <Fact>
     Public Sub WritesThePortToBothKeysAndShowsItAtTheNextStart()
-        Reset()
-        AddKeys("eval(")
-        Using console = StartConsole()
+        Using console = StartWithAKey()
             console.TabControl1.SelectedTab = console.TabPage2
             console.T_Port.Text = "65535"
             Assert.Equal({"恭喜，设置成功！"}, Answering(Sub() console.setServerValue.PerformClick()))
@@ -22,11 +20,9 @@ Public Class PortTests
 
     <Fact>
     Public Sub RefusesAPortOutsideOneTo65535OrNotAWholeNumber()
-        Reset()
-        AddKeys("eval(")
         Registry.SetValue(Tds, "PortNumber", 3389, RegistryValueKind.DWord)
         Registry.SetValue(RdpTcp, "PortNumber", 3389, RegistryValueKind.DWord)
-        Using console = StartConsole()
+        Using console = StartWithAKey()
             console.TabControl1.SelectedTab = console.TabPage2
             For Each port In {"0", "65536", "33.9", "rdp"}
                 console.T_Port.Text = port

@@ -1,9 +1,7 @@
 Public Class ServiceTests
     <Fact>
     Public Sub StartsAndStopsTheServiceAndTheTimerShowsItsStatus()
-        Reset()
-        AddKeys("eval(")
-        Using console = StartConsole()
+        Using console = StartWithAKey()
             Pump(1300)
             console.btn_start.PerformClick()
             Pump(1300)

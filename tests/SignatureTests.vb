@@ -6,9 +6,7 @@ Public Class SignatureTests
 
     <Fact>
     Public Sub AddsKeysAndDeletesTheSelectedOne()
-        Reset()
-        AddKeys("eval(")
-        Using console = StartConsole(), codes = OpenSignatures(console)
+        Using console = StartWithAKey(), codes = OpenSignatures(console)
             Assert.Equal({"eval("}, codes.lst_codes.Items.Cast(Of String))
             For Each key In {"WScript.Shell", "cmd.exe /c"}
                 codes.txt_code.Text = key
@@ -24,9 +22,7 @@ Public Class SignatureTests
 
     <Fact>
     Public Sub RefusesAnEmptyKeyAndADeleteWithNothingSelected()
-        Reset()
-        AddKeys("eval(")
-        Using console = StartConsole(), codes = OpenSignatures(console)
+        Using console = StartWithAKey(), codes = OpenSignatures(console)
             Dim said = Answering(Sub()
                                      codes.txt_code.Text = ""
                                      codes.btn_add.PerformClick()

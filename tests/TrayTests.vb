@@ -6,9 +6,7 @@ Public Class TrayTests
     ''' </summary>
     <Fact>
     Public Sub TheTrayMenuHidesShowsAndExits()
-        Reset()
-        AddKeys("eval(")
-        Using console = StartConsole()
+        Using console = StartWithAKey()
             console.隐藏程序ToolStripMenuItem.PerformClick()
             Assert.False(console.Visible)
             console.显示程序ToolStripMenuItem.PerformClick()
@@ -24,9 +22,7 @@ Public Class TrayTests
     ''' </summary>
     <Fact>
     Public Sub TheLinkAndTheBannerOpenTheMakersSite()
-        Reset()
-        AddKeys("eval(")
-        Using console = StartConsole()
+        Using console = StartWithAKey()
             console.TabControl1.SelectedTab = console.TabPage5
             Dim link = Assert.Throws(Of TargetInvocationException)(
                 Sub() GetType(LinkLabel).GetMethod("OnLinkClicked", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(console.LinkLabel1, {New LinkLabelLinkClickedEventArgs(console.LinkLabel1.Links(0))}))
