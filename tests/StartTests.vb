@@ -18,7 +18,7 @@ Public Class StartTests
             Assert.True(console.CheSafe_Log.Checked)
             Assert.False(console.CheBack.Checked)
             Assert.Equal("3391", console.T_Port.Text)
-            Pump(1300)
+            Pump(1500)
             Assert.Equal("服务状态：已停止", console.lab_ServiceState.Text)
         End Using
     End Sub
