@@ -20,12 +20,12 @@ Public Class CIniAccess
         If System.IO.File.Exists(iniFile) Then
             lines.AddRange(System.IO.File.ReadAllLines(iniFile, System.Text.Encoding.Default))
         End If
-        Dim sectionLine As Integer = FindSection(lines.ToArray(), section)
+        Dim sectionLine As Integer = FindSection(lines, section)
         If sectionLine < 0 Then
             lines.Add("[" & section & "]")
             sectionLine = lines.Count - 1
         End If
-        Dim keyLine As Integer = FindKey(lines.ToArray(), sectionLine, key)
+        Dim keyLine As Integer = FindKey(lines, sectionLine, key)
         If keyLine >= 0 Then
             lines(keyLine) = key & "=" & value
         Else
@@ -42,8 +42,8 @@ Public Class CIniAccess
     ''' <summary>
     ''' The line index of "[section]", or -1.
     ''' </summary>
-    Private Function FindSection(ByVal lines() As String, ByVal section As String) As Integer
-        For i As Integer = 0 To lines.Length - 1
+    Private Function FindSection(ByVal lines As IList(Of String), ByVal section As String) As Integer
+        For i As Integer = 0 To lines.Count - 1
             If String.Equals(lines(i).Trim(), "[" & section & "]", StringComparison.OrdinalIgnoreCase) Then
                 Return i
             End If
@@ -54,11 +54,11 @@ Public Class CIniAccess
     ''' <summary>
     ''' The line index of "key=" within the section that starts at sectionLine, or -1.
     ''' </summary>
-    Private Function FindKey(ByVal lines() As String, ByVal sectionLine As Integer, ByVal key As String) As Integer
+    Private Function FindKey(ByVal lines As IList(Of String), ByVal sectionLine As Integer, ByVal key As String) As Integer
         If sectionLine < 0 Then
             Return -1
         End If
-        For i As Integer = sectionLine + 1 To lines.Length - 1
+        For i As Integer = sectionLine + 1 To lines.Count - 1
             If lines(i).Trim().StartsWith("[") Then
                 Exit For
             End If
