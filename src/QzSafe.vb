@@ -168,7 +168,7 @@ Public Class QzSafe
             ' cacls prompts for confirmation, and "echo y|" answers it so the hidden batch does
             ' not hang. With /E the ACL is edited, here adding a deny entry for Everyone. Without
             ' /E, as in the blocks below, /G replaces the whole ACL.
-            strCmd += "echo y|cacls %SystemRoot%\sethc.exe /D Everyone /E#"
+            strCmd += "echo y|cacls %SystemRoot%\system32\sethc.exe /D Everyone /E#"
             strCmd += "echo y|cacls %SystemRoot%\ServicePackFiles\i386\sethc.exe /D Everyone /E"
             strCmdName(strCmd)
         End If
@@ -199,10 +199,10 @@ Public Class QzSafe
             strCmd += "attrib.exe +R +S +H %SystemRoot%\packet.dll#"
 
             strCmd += "echo y|cacls %SystemRoot%\pthreadVC.dll /c /g system:f administrators:f#"
-            strCmd += "attrib.exe +R +S +H %SystemRoot%\packet.dll#"
+            strCmd += "attrib.exe +R +S +H %SystemRoot%\pthreadVC.dll#"
 
             strCmd += "echo y|cacls %SystemRoot%\pthreadVC.dll /c /g system:f administrators:f#"
-            strCmd += "attrib.exe +R +S +H %SystemRoot%\packet.dll#"
+            strCmd += "attrib.exe +R +S +H %SystemRoot%\pthreadVC.dll#"
 
             strCmd += "echo y|cacls %SystemRoot%\wpcap.dll /c /g system:f administrators:f#"
             strCmd += "attrib.exe +R +S +H %SystemRoot%\wpcap.dll#"
@@ -280,7 +280,7 @@ Public Class QzSafe
             strCmd += "echo y|cacls %SystemRoot%\ServicePackFiles\i386\Shell.dll /c /g system:f administrators:f#"
             strCmd += "echo y|cacls %SystemRoot%\System32\boot.ini /c /g system:f administrators:f#"
             strCmd += "echo y|cacls %SystemRoot%\System32\AUTOEXEC.BAT /c /g system:f administrators:f#"
-            strCmd += "echo y|cacls %SystemDrive%\Program Files\Internet Explorer\iexplore.exe /c /g system:f administrators:f#"
+            strCmd += "echo y|cacls ""%SystemDrive%\Program Files\Internet Explorer\iexplore.exe"" /c /g system:f administrators:f#"
             strCmd += "echo y|cacls %SystemRoot%\System32\net.exe /c /g system:f administrators:f#"
             strCmd += "echo y|cacls %SystemRoot%\System32\net1.exe /c /g system:f administrators:f#"
             strCmd += "echo y|cacls %SystemRoot%\System32\ftp.exe /c /g system:f administrators:f#"
@@ -425,7 +425,7 @@ Public Class QzSafe
                 End If
             Next
             '单独处理All Users文件夹权限
-            strCmd += "echo y|cacls " + Replace(Environment.SystemDirectory, "windows\system32", "Documents and Settings\All Users") + " /c /g system:f administrators:f#"
+            strCmd += "echo y|cacls """ + Replace(Environment.SystemDirectory, "windows\system32", "Documents and Settings\All Users", 1, -1, CompareMethod.Text) + """ /c /g system:f administrators:f#"
             ' Drops the "#" left by the last append, so the split does not produce an empty final
             ' batch line.
             strCmd = Strings.Left(strCmd, strCmd.Length - 1)
@@ -676,7 +676,7 @@ Public Class QzSafe
 
                                     checktoscan = False
                                 End If
-                                If Not myfiles(i).IndexOf(Application.StartupPath & ":\RECYCLER\") < 0 Then
+                                If Not myfiles(i).IndexOf(":\RECYCLER\") < 0 Then
 
                                     checktoscan = False
                                 End If
@@ -953,9 +953,11 @@ Public Class QzSafe
         Dim LV As String
         LV = inicontrl.INIRead(Application.StartupPath & "\QzSafe.ini", "WebSafe", "lstV")
         If fbd_mcalist.ShowDialog = Windows.Forms.DialogResult.OK Then
-            ' This rejects a path that appears in the stored list, which covers an exact repeat
-            ' and a parent of an entry. With "D:\web\site1" stored, choosing "D:\web" stops here.
-            If LV.IndexOf(fbd_mcalist.SelectedPath) >= 0 Then
+            ' This rejects a path that starts a stored entry up to a folder boundary, which covers
+            ' an exact repeat and a parent of an entry. With "D:\web\site1" stored, choosing
+            ' "D:\web" stops here, and choosing "D:\web\site" does not.
+            Dim sep As String = System.IO.Path.DirectorySeparatorChar
+            If LV <> "" AndAlso ("||" & Replace(LV, "||", sep & "||") & sep).IndexOf("||" & fbd_mcalist.SelectedPath.TrimEnd(sep) & sep) >= 0 Then
                 MsgBox("错误，路径已经存在或有已包子目录包含！")
                 Exit Sub
             Else
@@ -968,9 +970,10 @@ Public Class QzSafe
                         arr(0) = LV
                     End If
                     For i = 0 To UBound(arr)
-                        ' This rejects a path that contains an existing entry. With "D:\web"
-                        ' stored, choosing "D:\web\site1" stops here.
-                        If fbd_mcalist.SelectedPath.IndexOf(arr(i)) >= 0 Then
+                        ' This rejects a path inside an existing entry. With "D:\web\site1"
+                        ' stored, choosing "D:\web\site1\images" stops here, and choosing
+                        ' "D:\web\site10" does not.
+                        If (fbd_mcalist.SelectedPath & sep).StartsWith(arr(i).TrimEnd(sep) & sep) Then
                             MsgBox("错误，该目录已有父目录添加在监控列表！")
                             Exit Sub
                         End If

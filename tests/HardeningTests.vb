@@ -26,7 +26,7 @@ Public Class HardeningTests
             Assert.Equal(console.PbarSys.Maximum, console.PbarSys.Value)
             Assert.Equal("100%", console.xitonganquanjindu.Text)
             Dim lines = File.ReadAllLines(CmdLog)
-            Assert.Contains("echo y|cacls %SystemRoot%\sethc.exe /D Everyone /E", lines)
+            Assert.Contains("echo y|cacls %SystemRoot%\system32\sethc.exe /D Everyone /E", lines)
             Assert.Contains("net start mysql", lines)
             Assert.Contains("del %SystemRoot%\MEMORY.DMP /s /q /f", lines)
             console.CheAll.Checked = False
