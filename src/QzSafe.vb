@@ -12,7 +12,6 @@ Public Class QzSafe
     ''' </summary>
     Dim keysarr() As String
     Dim inicontrl As New CIniAccess
-    Dim ive() As System.IO.DriveInfo = System.IO.DriveInfo.GetDrives
     Dim searchfileNum As Long
     ''' <summary>
     ''' True only while a scan is running. Clearing it stops SearchAllFile at its next folder.
@@ -42,7 +41,6 @@ Public Class QzSafe
     ''' </summary>
     Private Sub strCmdName(ByVal strCmd As String)
 
-        Dim pro As New Process()
         ' Encoding.Default writes in the ANSI code page, which cmd.exe uses to read batch files,
         ' so non-ASCII paths survive.
         Dim sw As New System.IO.StreamWriter(Application.StartupPath + "\dat\do.bat", False, System.Text.Encoding.Default)
@@ -156,7 +154,6 @@ Public Class QzSafe
         Dim allnum As Integer = 14
         Dim strCmd As String = ""
         xitonganquanjindu.Visible = True
-        Dim str As String = Environment.SystemDirectory
         PbarSys.Maximum = allnum
         PbarSys.Value = 0
         xitonganquanjindu.Text = "0%"
@@ -415,7 +412,7 @@ Public Class QzSafe
             labsys.Text = "当前操作：正在处理各磁盘权限..."
 
 
-            ' These locals hide the class fields of the same names for the rest of this block.
+            ' The local i hides the class field of the same name for the rest of this block.
             Dim ive() As System.IO.DriveInfo = System.IO.DriveInfo.GetDrives '循环各磁盘修改文件夹权限
             Dim i As Integer
             For i = 0 To UBound(ive)
@@ -595,7 +592,7 @@ Public Class QzSafe
                         Dim filtems As String
                         ' The extension is whatever follows the last dot in the full path.
                         Dim farr() As String = file.Split(".")
-                        filtems = "," & farr(UBound(farr)).ToString & ","
+                        filtems = "," & farr(UBound(farr)) & ","
                         ' Commas on both sides make the match exact. For "x.asp" the test is
                         ' ",asp," against ",asp,aspx,php,", so "as" could never match "asp". The
                         ' comparison is case-sensitive.
@@ -652,7 +649,7 @@ Public Class QzSafe
                     If file.IndexOf(".") >= 0 Then
                         Dim filtems As String
                         Dim farr() As String = file.Split(".")
-                        filtems = "," & farr(UBound(farr)).ToString & ","
+                        filtems = "," & farr(UBound(farr)) & ","
 
                         If ("," & TextFilter.Text & ",").IndexOf(filtems) >= 0 Then
                             Dim filsizeN As Long = My.Computer.FileSystem.GetFileInfo(file).Length
