@@ -16,7 +16,7 @@ Public Class QzSafe
     ''' <summary>
     ''' True only while a scan is running. Clearing it stops SearchAllFile at its next folder.
     ''' </summary>
-    Dim nowSearCh As Boolean = False
+    Dim nowSearch As Boolean = False
     Dim AllDisk As Boolean
     Dim maxfileSize As Long
     ''' <summary>
@@ -548,7 +548,7 @@ Public Class QzSafe
         Dim findcmd As OleDbCommand
         Dim dr As OleDbDataReader
         Dim conn As OleDbConnection
-        Dim id As String = ""
+        Dim keycodes As String = ""
         connstr = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Application.StartupPath & "\dat\codes.dat;Persist Security Info=true"
         Sqlstr = "select * from keys"
         conn = New OleDbConnection(connstr)
@@ -559,16 +559,16 @@ Public Class QzSafe
             ' Each row is put in front of the previous ones, so rows A then B give
             ' "B&mykeysplitA&mykeysplit". The result is in reverse row order with one trailing
             ' separator.
-            id = dr("keycodes") & "&mykeysplit" & id
+            keycodes = dr("keycodes") & "&mykeysplit" & keycodes
         End While
         conn.Close()
 
-        If id.Length > 0 Then
+        If keycodes.Length > 0 Then
             ' Removes the 11 characters of the trailing "&mykeysplit".
-            id = Strings.Left(id, id.Length - ("&mykeysplit".Length))
+            keycodes = Strings.Left(keycodes, keycodes.Length - "&mykeysplit".Length)
         End If
 
-        Return id
+        Return keycodes
     End Function
 
     ''' <summary>
@@ -631,9 +631,9 @@ Public Class QzSafe
     Private Sub SearchAllFile(ByVal path As String)
         On Error Resume Next
         Err.Clear()
-        ' The stop button clears nowSearCh during one of the DoEvents calls. The walk then ends at
+        ' The stop button clears nowSearch during one of the DoEvents calls. The walk then ends at
         ' the next folder it enters, but the rest of the current folder's files are still scanned.
-        If nowSearCh = False Then
+        If nowSearch = False Then
             Exit Sub
         End If
         Dim mydirs() As String = System.IO.Directory.GetDirectories(path)
@@ -886,7 +886,7 @@ Public Class QzSafe
             ' SearchAllFile returns and shows the completion message.
             If SafeBut.Text = "开始查杀" Then
                 GroupLog.Text = ""
-                nowSearCh = True
+                nowSearch = True
                 searchfileNum = 0
                 btn_search.Enabled = False
                 ' The button stays disabled while files are counted, so the count cannot be
@@ -908,14 +908,14 @@ Public Class QzSafe
                 searchfileNum = 0
                 pb_search.Value = 0
                 pb_search.Maximum = 0
-                nowSearCh = False
+                nowSearch = False
                 btn_search.Enabled = True
 
             Else
                 searchfileNum = 0
                 pb_search.Value = 0
                 pb_search.Maximum = 0
-                nowSearCh = False
+                nowSearch = False
                 btn_search.Enabled = True
                 SafeBut.Text = "开始查杀"
             End If
